@@ -65,12 +65,9 @@ Public Class ProgramTests
 
     <Fact>
     Public Sub ShowEditorTurnsTheWatchdogOffAndHideEditorOn()
-        Restore()
-        Window.ShowEditorToolStripMenuItem.PerformClick()
+        ShowEditorThroughAQuietSpell()
         Assert.Equal(New Size(640, 480), Window.Size)
         Assert.Equal("Hide Editor", Window.ShowEditorToolStripMenuItem.Text)
-        WaitFor(AddressOf Ended, 9)
-        Assert.False(Ended())
 
         Window.ShowEditorToolStripMenuItem.PerformClick()
         Assert.Equal(New Size(640, 100), Window.Size)
@@ -80,10 +77,7 @@ Public Class ProgramTests
 
     <Fact>
     Public Sub MinimizeCollapsesTheEditorAndTurnsTheWatchdogOn()
-        Restore()
-        Window.ShowEditorToolStripMenuItem.PerformClick()
-        WaitFor(AddressOf Ended, 9)
-        Assert.False(Ended())
+        ShowEditorThroughAQuietSpell()
 
         Window.MinimiseToolStripMenuItem.PerformClick()
         Assert.True(WaitFor(Function() Window.WindowState = FormWindowState.Minimized, 3))
@@ -200,9 +194,15 @@ Public Class ProgramTests
         Assert.True(WaitFor(AddressOf Ended, 2))
     End Sub
 
-    ''' <summary>Brings the minimized window back, as its taskbar button would.</summary>
-    Private Sub Restore()
+    ''' <summary>
+    ''' Brings the minimized window back, as its taskbar button would, shows the editor, and lets more
+    ''' than 15 quiet ticks pass: with the watchdog off the program keeps running.
+    ''' </summary>
+    Private Sub ShowEditorThroughAQuietSpell()
         Window.WindowState = FormWindowState.Normal
         Assert.True(WaitFor(Function() Window.WindowState = FormWindowState.Normal, 3))
+        Window.ShowEditorToolStripMenuItem.PerformClick()
+        WaitFor(AddressOf Ended, 9)
+        Assert.False(Ended())
     End Sub
 End Class
