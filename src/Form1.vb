@@ -228,9 +228,9 @@ Public Class Form1
     Private Function InternetShortcutTarget(fn As String) As String
         Dim tr As StreamReader = My.Computer.FileSystem.OpenTextFileReader(fn)
         Dim line As String = ""
-        For i = 1 To 5
+        Do
             line = tr.ReadLine()
-        Next
+        Loop Until line Is Nothing OrElse line.StartsWith("URL=", StringComparison.OrdinalIgnoreCase)
         tr.Close()
         Return line.Substring(4)
     End Function

@@ -105,6 +105,11 @@ Public Class ProgramTests
         Click(Window.Button_Next)
         Assert.Equal("Record # 2", Window.Label_RecordNo.Text)
         Assert.Equal("/usr/bin/true", Window.TextBox_Target.Text)
+
+        ' A minimal internet shortcut has its URL on line two.
+        File.WriteAllText(Data + "shortcuts/3.url", "[InternetShortcut]" & vbCrLf & "URL=https://example.org/" & vbCrLf)
+        Click(Window.Button_Next)
+        Assert.Equal("https://example.org/", Window.TextBox_Target.Text)
     End Sub
 
     <Fact>
