@@ -11,8 +11,8 @@ Imports System.Security.AccessControl
 Public Class Form1
 
     ''' <summary>
-    ''' Arrays and record numbers are sized from this, but the loops below are fixed at 0 To 99 and
-    ''' it is also used as the collapsed window height, so changing it touches all of these.
+    ''' Arrays, loops and record numbers are sized from this. It is also used as the collapsed
+    ''' window height, so changing it changes that too.
     ''' </summary>
     Const maxapps As Integer = 100
 
@@ -39,7 +39,7 @@ Public Class Form1
         ' Collapsed height is maxapps, so 100 pixels, against 480 when the editor is shown.
         Me.Size = New Size(640, maxapps)
         'getatimes
-        For i = 0 To 99
+        For i = 0 To maxapps - 1
             ' Snapshot is taken after CreateLaunchSystem has rewritten every app file, so
             ' rewriting them is not taken as a click.
             accesstime1(i) = File.GetLastAccessTime(appsdir + "app" + Trim(Str(i + 1)) + ".html")
@@ -132,7 +132,7 @@ Public Class Form1
         If Not My.Computer.FileSystem.DirectoryExists(appsdir) Then
             Directory.CreateDirectory(appsdir)
         End If
-        For i = 0 To 99
+        For i = 0 To maxapps - 1
             loadfile = appsdir + "app" + Trim(Str(i + 1)) + ".html"
             ' File.Create empties any existing file, so old contents never survive.
             File.Create(loadfile).Close()
@@ -147,7 +147,7 @@ Public Class Form1
         ' For example, images 1, 2 and 5 give item_1, item_2 and item_3, with item_3 linking to
         ' app5.html.
         counter = 0
-        For i = 0 To 99
+        For i = 0 To maxapps - 1
             imagename = imagedir + Trim(Str(i + 1)) + ".jpg"
             If My.Computer.FileSystem.FileExists(imagename) Then
                 counter = counter + 1
@@ -195,7 +195,7 @@ Public Class Form1
     ''' every tick, so each change launches once.
     ''' </summary>
     Private Sub CheckFiles()
-        For i = 0 To 99
+        For i = 0 To maxapps - 1
             accesstime2(i) = File.GetLastAccessTime(appsdir + "app" + Trim(Str(i + 1)) + ".html")
             If DateTime.Compare(accesstime2(i), accesstime1(i)) <> 0 Then
                 Launchapp(i + 1)
