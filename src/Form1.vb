@@ -11,8 +11,7 @@ Imports System.Security.AccessControl
 Public Class Form1
 
     ''' <summary>
-    ''' Arrays, loops and record numbers are sized from this. It is also used as the collapsed
-    ''' window height, so changing it changes that too.
+    ''' The number of records: arrays, loops and record numbers are sized from this.
     ''' </summary>
     Const maxapps As Integer = 100
 
@@ -36,8 +35,8 @@ Public Class Form1
         CreateLaunchSystem()
         recordnum = 1
         LoadEditor()
-        ' Collapsed height is maxapps, so 100 pixels, against 480 when the editor is shown.
-        Me.Size = New Size(640, maxapps)
+        ' Collapsed to 100 pixels high, against 480 when the editor is shown.
+        Me.Size = New Size(640, 100)
         'getatimes
         For i = 0 To maxapps - 1
             ' Snapshot is taken after CreateLaunchSystem has rewritten every app file, so
@@ -360,7 +359,7 @@ Public Class Form1
         ' not exit the program.
         If showeditor = True Then
             showeditor = False
-            Me.Size = New Size(640, maxapps)
+            Me.Size = New Size(640, 100)
             ShowEditorToolStripMenuItem.Text = "Show Editor"
             wdenabled = True
         Else
@@ -407,7 +406,7 @@ Public Class Form1
     ''' </summary>
     Private Sub MinimiseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MinimiseToolStripMenuItem.Click
         showeditor = False
-        Me.Size = New Size(640, maxapps)
+        Me.Size = New Size(640, 100)
         ShowEditorToolStripMenuItem.Text = "Show Editor"
         wdenabled = True
         Me.WindowState = FormWindowState.Minimized
