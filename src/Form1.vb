@@ -237,9 +237,7 @@ Public Class Form1
 
     Private Function ShortcutExtract(fn) As IWshRuntimeLibrary.IWshShortcut
         Dim shell As New IWshRuntimeLibrary.WshShell
-        Dim shortcut As IWshRuntimeLibrary.IWshShortcut
-        shortcut = shell.CreateShortcut(CStr(fn))
-        Return shortcut
+        Return shell.CreateShortcut(fn)
     End Function
 
     ''' <summary>
