@@ -443,13 +443,13 @@ Public Class Form1
 
     Private Sub LikeItDonateHereToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LikeItDonateHereToolStripMenuItem.Click
         'launch link
-        Dim inst As String = "https://paypal.me/exampledonor?country.x=AU&locale.x=en_AU"
-        Dim instoptions As New ProcessStartInfo With {
-            .FileName = inst,
+        Dim link As String = "https://paypal.me/exampledonor?country.x=AU&locale.x=en_AU"
+        Dim linkoptions As New ProcessStartInfo With {
+            .FileName = link,
             .UseShellExecute = True,
             .CreateNoWindow = False,
             .WorkingDirectory = sliderdir
         }
-        Process.Start(instoptions)
+        Process.Start(linkoptions)
     End Sub
 End Class
